@@ -16,13 +16,16 @@ Class MainWindow
         uriSource = My.Application.args
         bi3 = New BitmapImage
         bi3.BeginInit()
-        ' New Uri(String) needs an absolute path or URI, so a bare relative file name throws here.
-        bi3.UriSource = New Uri(uriSource)
+        ' New Uri(String) needs an absolute path, so a relative file name is made full first.
+        bi3.UriSource = New Uri(System.IO.Path.GetFullPath(uriSource))
         bi3.EndInit()
         Me.ImageView.Source = bi3
         Me.Icon = bi3
         Width = bi3.PixelWidth
         Height = bi3.PixelHeight
+        ' The image takes its pixel size, and the window follows it (onResize).
+        Me.ImageView.Width = Width
+        Me.ImageView.Height = Height
         ' Only the part after the last backslash is kept. For example, "C:\pics\cat.png" gives
         ' "cat.png", and a path without backslashes stays whole.
         Dim splittedFileName() As String = bi3.UriSource.OriginalString.Split("\")
@@ -34,7 +37,7 @@ Class MainWindow
     ''' <summary>
     ''' resize app window by content
     ''' </summary>
-    Private Sub onResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub onResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged, ImageView.SizeChanged
 
         Me.Width = Me.ImageView.Width
         Me.Height = Me.ImageView.Height
@@ -82,8 +85,13 @@ Class MainWindow
         Me.Top += y
     End Sub
 
+    ''' <summary>
+    ''' change this image size, the window follows it
+    ''' </summary>
+    ''' <param name="p">grow on both sides</param>
     Private Sub resizeMe(ByVal p As Integer)
-
+        Me.ImageView.Width += p
+        Me.ImageView.Height += p
     End Sub
 
     Private Sub closeByMouse(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MouseRightButtonUp
