@@ -7,28 +7,28 @@ Class MainWindow
 
     Private Sub onLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Loaded
         Dim uriSource As String
-        Dim bi3 As BitmapImage
+        Dim bitmap As BitmapImage
         Dim Width As Integer
         Dim Height As Integer
 
         ' This is set only when a command-line argument was given, which is also the only case
         ' where startup opens this window.
         uriSource = My.Application.args
-        bi3 = New BitmapImage
-        bi3.BeginInit()
+        bitmap = New BitmapImage
+        bitmap.BeginInit()
         ' New Uri(String) needs an absolute path, so a relative file name is made full first.
-        bi3.UriSource = New Uri(System.IO.Path.GetFullPath(uriSource))
-        bi3.EndInit()
-        Me.ImageView.Source = bi3
-        Me.Icon = bi3
-        Width = bi3.PixelWidth
-        Height = bi3.PixelHeight
+        bitmap.UriSource = New Uri(System.IO.Path.GetFullPath(uriSource))
+        bitmap.EndInit()
+        Me.ImageView.Source = bitmap
+        Me.Icon = bitmap
+        Width = bitmap.PixelWidth
+        Height = bitmap.PixelHeight
         ' The image takes its pixel size, and the window follows it (onResize).
         Me.ImageView.Width = Width
         Me.ImageView.Height = Height
         ' Only the part after the last backslash is kept. For example, "C:\pics\cat.png" gives
         ' "cat.png", and a path without backslashes stays whole.
-        Dim splittedFileName() As String = bi3.UriSource.OriginalString.Split("\")
+        Dim splittedFileName() As String = bitmap.UriSource.OriginalString.Split("\")
         ' The tooltip shows the name and pixel size on two lines, e.g. "cat.png" then "640x480".
         Me.ImageView.ToolTip = splittedFileName(splittedFileName.Length - 1) & vbCrLf & Width.ToString & "x" & Height.ToString
 
