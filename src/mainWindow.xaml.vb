@@ -8,8 +8,8 @@ Class MainWindow
     Private Sub onLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Loaded
         Dim uriSource As String
         Dim bitmap As BitmapImage
-        Dim Width As Integer
-        Dim Height As Integer
+        Dim pixelWidth As Integer
+        Dim pixelHeight As Integer
 
         ' This is set only when a command-line argument was given, which is also the only case
         ' where startup opens this window.
@@ -21,16 +21,16 @@ Class MainWindow
         bitmap.EndInit()
         Me.ImageView.Source = bitmap
         Me.Icon = bitmap
-        Width = bitmap.PixelWidth
-        Height = bitmap.PixelHeight
+        pixelWidth = bitmap.PixelWidth
+        pixelHeight = bitmap.PixelHeight
         ' The image takes its pixel size, and the window follows it (onResize).
-        Me.ImageView.Width = Width
-        Me.ImageView.Height = Height
+        Me.ImageView.Width = pixelWidth
+        Me.ImageView.Height = pixelHeight
         ' Only the part after the last backslash is kept. For example, "C:\pics\cat.png" gives
         ' "cat.png", and a path without backslashes stays whole.
         Dim splittedFileName() As String = bitmap.UriSource.OriginalString.Split("\")
         ' The tooltip shows the name and pixel size on two lines, e.g. "cat.png" then "640x480".
-        Me.ImageView.ToolTip = splittedFileName(splittedFileName.Length - 1) & vbCrLf & Width.ToString & "x" & Height.ToString
+        Me.ImageView.ToolTip = splittedFileName(splittedFileName.Length - 1) & vbCrLf & pixelWidth.ToString & "x" & pixelHeight.ToString
 
     End Sub
 
