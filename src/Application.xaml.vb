@@ -3,7 +3,7 @@ Class Application
     ' Application-level events, such as Startup, Exit, and DispatcherUnhandledException
     ' can be handled in this file.
 
-    Public Property args As String = Nothing
+    Public Property ImagePath As String = Nothing
 
     ''' <summary>
     ''' With no arguments the settings window opens instead of the viewer. Otherwise only the first
@@ -13,7 +13,7 @@ Class Application
         If e.Args.Length = 0 Then
             Me.StartupUri = New Uri("SettingsWindow.xaml", UriKind.Relative)
         Else
-            args = e.Args(0)
+            ImagePath = e.Args(0)
         End If
     End Sub
 

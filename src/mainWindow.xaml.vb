@@ -13,7 +13,7 @@ Class MainWindow
 
         ' This is set only when a command-line argument was given, which is also the only case
         ' where startup opens this window.
-        uriSource = My.Application.args
+        uriSource = My.Application.ImagePath
         bitmap = New BitmapImage
         bitmap.BeginInit()
         ' New Uri(String) needs an absolute path, so a relative file name is made full first.

@@ -1,6 +1,6 @@
 Namespace My
     ''' <summary>
-    ''' My.Application of this WPF program: the running Application, which holds args and Info.
+    ''' My.Application of this WPF program: the running Application, which holds ImagePath and Info.
     ''' </summary>
     <Global.Microsoft.VisualBasic.HideModuleName()> _
     Module MyWpfExtension
